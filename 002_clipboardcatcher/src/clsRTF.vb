@@ -1,0 +1,158 @@
+Option Explicit On
+
+Public Class clsRTF
+    Friend fontTable As String = ""
+    Friend fontTableStart As Integer = 0
+    Friend fontTableEnd As Integer = 0
+    Friend lastFontDef As String = ""
+    Friend lastFontIndex As Integer
+
+    Friend colorTable As String = ""
+    Friend colorTableStart As Integer = 0
+    Friend colorTableEnd As Integer = 0
+
+    Friend header As String = ""
+    Friend headerStart As Integer = 0
+    Friend headerEnd As Integer = 0
+
+    Sub New(ByRef rtf As String)
+        AnalizeRTF(rtf)
+    End Sub
+
+    Private Sub AnalizeRTF(ByRef rtf As String)
+        Dim i As Integer = rtf.IndexOf("{\fonttbl")
+        Dim brc As Integer
+        If i <> -1 Then
+            brc = 1
+            i = i + "{\fonttbl".Length
+            fontTableStart = i
+            ' brc starts at 1 for the opening brace of "{\fonttbl" and the loop stops on its
+            ' matching closing brace, so fontTableEnd points at that brace.
+            Do While i < (rtf.Length - 1)
+                If rtf.Substring(i, 1) = "{" Then brc += 1
+                If rtf.Substring(i, 1) = "}" Then brc -= 1
+                If rtf.Substring(i, 1) = "}" And brc = 0 Then Exit Do
+                i = i + 1
+            Loop
+            fontTableEnd = i
+            fontTable = rtf.Substring(fontTableStart, (i - fontTableStart - 1))
+        End If
+
+        i = rtf.IndexOf("{\colortbl")
+        If i <> -1 Then
+            brc = 1
+            i = i + 1
+            colorTableStart = i
+            Do While (i < rtf.Length)
+                i += 1
+                If rtf.Substring(i, 1) = "{" Then brc += 1
+                If rtf.Substring(i, 1) = "}" Then brc -= 1
+                If rtf.Substring(i, 1) = "}" And brc = 0 Then Exit Do
+            Loop
+            colorTableEnd = i
+            colorTable = rtf.Substring(colorTableStart, (i - colorTableStart))
+        Else
+            ' Without a color table, both positions sit just after the font table, so headerEnd
+            ' still falls on the font table's closing brace.
+            colorTableStart = fontTableEnd + 1
+            colorTableEnd = colorTableStart
+            colorTable = ""
+        End If
+
+        headerStart = rtf.IndexOf("{\rtf")
+        If fontTableEnd > colorTableEnd Then
+            headerEnd = fontTableEnd
+        Else
+            headerEnd = colorTableEnd
+        End If
+        header = rtf.Substring(headerStart, (headerEnd - headerStart) + 1)
+
+        lastFontDef = GetLastFontDef(fontTable)
+        lastFontIndex = GetLastFontIndex(lastFontDef)
+    End Sub
+
+    Private Function GetLastFontDef(ByVal fntTable As String) As String
+        Dim i As Integer = fntTable.LastIndexOf("{")
+        If i = -1 Then
+            Return fntTable
+        Else
+            Return fntTable.Substring(i, fntTable.Length - i)
+        End If
+    End Function
+
+    Public Sub InsertFontTable(ByRef insertTo As String, ByRef insertFrom As String) 'should be only one font
+        Dim idx1 As Integer
+        ' Analyzing insertTo first captures where its font table closes, before analyzing
+        ' insertFrom overwrites every table field.
+        AnalizeRTF(insertTo)
+        Dim curIndex As Integer = fontTableEnd
+        Dim fontIndex As Integer = GetLastFontIndex(fontTable) + 1
+
+        AnalizeRTF(insertFrom)
+
+        Dim arrayOfBraces() As String = fontTable.Replace("\fonttbl", "").Trim(New Char() {"{", "}"}).Split(New String() {"}{"}, StringSplitOptions.RemoveEmptyEntries)
+        Dim tmpStr As String
+
+        For Each tmpStr In arrayOfBraces
+            ' Positions 1 to 5 are searched for the end of the "\fN" prefix, so font numbers of up
+            ' to four digits are removed, e.g. "\f12 Arial;" loses "\f12".
+            idx1 = tmpStr.IndexOfAny(New Char() {"\", " "}, 1, 5)
+            tmpStr = tmpStr.Remove(0, idx1)
+            insertTo = insertTo.Insert(curIndex, "{\f" & fontIndex.ToString & " " & tmpStr & "}")
+
+            Dim exp As New Text.RegularExpressions.Regex("\\f\d+\s")
+            ' Every \fN in the content is renumbered to the new index, and the header comes from
+            ' insertFrom because getContent analyzed it last.
+            insertFrom = header & exp.Replace(getContent(insertFrom), "\f" & fontIndex.ToString & " ") & "}"
+            fontIndex += 1
+        Next
+
+    End Sub
+
+    Public Sub InsertColorTable(ByRef insertTo As String, ByRef insertFrom As String) 'should be only one color
+        AnalizeRTF(insertTo)
+        Dim curIndex As Integer = colorTableEnd
+
+        AnalizeRTF(insertFrom)
+        insertTo = insertTo.Insert(curIndex, colorTable)
+    End Sub
+
+    Public Sub InsertNewText(ByRef insertTo As String, ByRef insertFrom As String)
+        AnalizeRTF(insertFrom)
+        ' The copied text runs from just after insertFrom's header through its last closing brace.
+        insertTo = insertTo.Insert(insertTo.LastIndexOf("}") - 1, insertFrom.Substring(headerEnd + 1, insertFrom.LastIndexOf("}") - headerEnd))
+    End Sub
+
+    Private Function GetLastFontIndex(ByVal fontDef As String) As Integer
+        Dim idxStart As Integer
+        Dim idx1 As Integer
+        fontDef = fontDef.Replace("\fonttbl", "")
+        idxStart = fontDef.LastIndexOf("{\f") + 3
+        Try
+            ' A "\" terminator is tried first; if it is missing or the text before it isn't
+            ' numeric, the number is read up to a space instead.
+            idx1 = Integer.Parse(fontDef.Substring(idxStart, fontDef.IndexOf("\", idxStart) - idxStart))
+            Return idx1
+        Catch ex As Exception
+            idx1 = Integer.Parse(fontDef.Substring(idxStart, fontDef.IndexOf(" ", idxStart) - idxStart))
+            Return idx1
+        End Try
+    End Function
+
+    Public Function getContent(ByRef s As String) As String
+        AnalizeRTF(s)
+        Return s.Substring(headerEnd + 1).Trim(New Char() {"{", "}"})
+    End Function
+
+    Public Sub mergeItem()
+        Dim rtf As New System.Windows.Forms.RichTextBox
+        rtf.LoadFile(AppSettings.TextFile)
+        rtf.SelectionStart = rtf.Text.Length
+        rtf.SelectionLength = 0
+        ' Paste places the clipboard contents at the end of the loaded text.
+        rtf.Paste()
+        rtf.SaveFile(AppSettings.TextFile, RichTextBoxStreamType.RichText)
+        rtf.Dispose()
+        rtf = Nothing
+    End Sub
+End Class
