@@ -65,13 +65,22 @@ Partial Public Class frmSettings
     Friend WithEvents btnEMailTest As System.Windows.Forms.Button
     Friend WithEvents chkLastClipOnly As System.Windows.Forms.CheckBox
 
-    Private Sub frmSettings_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    'page to open: 2 Google, 3 E-mail, 4 FTP, else Files
+    Friend intMode As Integer = 1
+    Private booLoading As Boolean = True
+    Friend gFriend As clsGoogleFriend
+    'tray-click actions, in the order of frmClipboardCatcher.RunTrayAction
+    Friend cmbItems() As String = {"Show/hide the window", "Start/stop catching", "Show the clipboard history", "Open the settings", "Search Google for the clipboard text", "Nothing"}
+    Friend extensions() As String = {"TXT", "HTML", "RTF", "CSV"}
+    Friend imgformats() As String = {"BMP", "GIF", "JPG", "PNG"}
+
+    Private Sub frmSettings_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         Select Case e.KeyCode
             Case Keys.Escape
                 Me.Close()
         End Select
     End Sub
-    Private Sub FrmFileSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmFileSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim tempPara() As String
         Dim curPara, s As String
 
