@@ -96,6 +96,8 @@ Public Class clsCoreHandler
         If Not savelastcliponly AndAlso File.Exists(AppSettings.TextFile) Then doc = File.ReadAllText(AppSettings.TextFile)
         For Each piece As String In New String() {delimRtf, clipRtf}
             If piece Is Nothing Then Continue For
+            ' Whatever follows the document's closing brace (a line end, a null) is left out.
+            piece = piece.Substring(0, piece.LastIndexOf("}") + 1)
             If String.IsNullOrEmpty(doc) Then
                 doc = piece
             Else

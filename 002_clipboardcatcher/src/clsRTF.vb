@@ -54,7 +54,7 @@ Public Class clsRTF
         Else
             ' Without a color table, both positions sit just after the font table, so headerEnd
             ' still falls on the font table's closing brace.
-            colorTableStart = fontTableEnd + 1
+            colorTableStart = fontTableEnd
             colorTableEnd = colorTableStart
             colorTable = ""
         End If
@@ -112,15 +112,22 @@ Public Class clsRTF
     Public Sub InsertColorTable(ByRef insertTo As String, ByRef insertFrom As String) 'should be only one color
         AnalizeRTF(insertTo)
         Dim curIndex As Integer = colorTableEnd
+        Dim hasColorTable As Boolean = (colorTable <> "")
 
         AnalizeRTF(insertFrom)
-        insertTo = insertTo.Insert(curIndex, colorTable)
+        ' Without a color table of its own, insertTo gets insertFrom's whole group after its font table.
+        If hasColorTable Then
+            ' Only the entries join insertTo's table; a second \colortbl keyword would break it.
+            insertTo = insertTo.Insert(curIndex, colorTable.Replace("\colortbl", "").TrimStart())
+        ElseIf colorTable <> "" Then
+            insertTo = insertTo.Insert(curIndex + 1, "{" & colorTable & "}")
+        End If
     End Sub
 
     Public Sub InsertNewText(ByRef insertTo As String, ByRef insertFrom As String)
         AnalizeRTF(insertFrom)
-        ' The copied text runs from just after insertFrom's header through its last closing brace.
-        insertTo = insertTo.Insert(insertTo.LastIndexOf("}") - 1, insertFrom.Substring(headerEnd + 1, insertFrom.LastIndexOf("}") - headerEnd))
+        ' The copied text runs from just after insertFrom's header up to its last closing brace.
+        insertTo = insertTo.Insert(insertTo.LastIndexOf("}") - 1, insertFrom.Substring(headerEnd + 1, insertFrom.LastIndexOf("}") - headerEnd - 1))
     End Sub
 
     Private Function GetLastFontIndex(ByVal fontDef As String) As Integer
