@@ -22,17 +22,20 @@ Public Class clsCoreHandler
         End If
     End Sub
 
-    Private Sub CatchImage(ByVal img As Image)
+    Friend Sub CatchImage(ByVal img As Image)
         Directory.CreateDirectory(AppSettings.ImagesDir)
         Dim ext As String = AppSettings.ImagesFormat.ToLower
         Dim fName As String = AppSettings.ImagesDir & "\" & GetFileName(Now) & "." & ext
-        If currImgFormat.Equals(ImageFormat.Jpeg) Then
-            Dim params As New EncoderParameters(1)
-            params.Param(0) = New EncoderParameter(Encoder.Quality, CLng(AppSettings.ImageQuality))
-            img.Save(fName, ImageCodecInfo.GetImageEncoders().First(Function(c) c.FormatID = ImageFormat.Jpeg.Guid), params)
-        Else
-            img.Save(fName, currImgFormat)
-        End If
+        ' Saved through a stream, so the path is the program's own (Mono maps its backslashes).
+        Using fs As New FileStream(fName, FileMode.Create)
+            If currImgFormat.Equals(ImageFormat.Jpeg) Then
+                Dim params As New EncoderParameters(1)
+                params.Param(0) = New EncoderParameter(Encoder.Quality, CLng(AppSettings.ImageQuality))
+                img.Save(fs, ImageCodecInfo.GetImageEncoders().First(Function(c) c.FormatID = ImageFormat.Jpeg.Guid), params)
+            Else
+                img.Save(fs, currImgFormat)
+            End If
+        End Using
         If AppSettings.MergeImages AndAlso AppSettings.FileFormat = "RTF" Then
             If Not File.Exists(AppSettings.TextFile) Then NewRtf("").SaveFile(AppSettings.TextFile)
             Call New clsRTF(File.ReadAllText(AppSettings.TextFile)).mergeItem()

@@ -105,7 +105,10 @@ Public Class frmClipboardCatcher
     End Sub
 
     Private Sub GoogleSearch()
-        If Clipboard.ContainsText() Then Process.Start("https://www.google.com/search?q=" & Uri.EscapeDataString(Clipboard.GetText()))
+        If Not Clipboard.ContainsText() Then Exit Sub
+        Dim url As String = "https://www.google.com/search?q=" & Uri.EscapeDataString(Clipboard.GetText())
+        ' Mono opens no URL by itself; the desktop's xdg-open starts the default browser there.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", url) Else Process.Start(url)
     End Sub
 
     Friend Sub ShowHistory()
