@@ -160,6 +160,8 @@ Alias "GlobalAddAtomA" _
     '
     Friend Sub PlaySound(ByVal file2play As String)
         player.SoundLocation = file2play
+        ' Loaded first, so a missing file throws here, to the caller, and not on the playing thread.
+        player.Load()
         ' Play returns at once, and the sound plays on another thread.
         player.Play()
 

@@ -271,9 +271,9 @@ Partial Class frmSettings
         Me.btnTestGoogle.Name = "btnTestGoogle"
         Me.btnTestGoogle.Size = New System.Drawing.Size(80, 25)
         Me.btnTestGoogle.Text = "Test"
-        Me.Label13.Location = New System.Drawing.Point(100, 102)
+        Me.Label13.Location = New System.Drawing.Point(8, 312)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(230, 60)
+        Me.Label13.Size = New System.Drawing.Size(330, 56)
         Me.Label10.AutoSize = True
         Me.Label10.Location = New System.Drawing.Point(8, 132)
         Me.Label10.Name = "Label10"
@@ -290,14 +290,14 @@ Partial Class frmSettings
         Me.btnRefresh.Size = New System.Drawing.Size(70, 25)
         Me.btnRefresh.Text = "Refresh"
         Me.chkAskComment.AutoSize = True
-        Me.chkAskComment.Location = New System.Drawing.Point(8, 192)
+        Me.chkAskComment.Location = New System.Drawing.Point(8, 252)
         Me.chkAskComment.Name = "chkAskComment"
         Me.chkAskComment.Text = "Ask for a comment on upload"
         Me.chkProxyGoogle.AutoSize = True
-        Me.chkProxyGoogle.Location = New System.Drawing.Point(8, 222)
+        Me.chkProxyGoogle.Location = New System.Drawing.Point(8, 282)
         Me.chkProxyGoogle.Name = "chkProxyGoogle"
         Me.chkProxyGoogle.Text = "Use a proxy"
-        Me.btnProxyGoogle.Location = New System.Drawing.Point(345, 222)
+        Me.btnProxyGoogle.Location = New System.Drawing.Point(345, 282)
         Me.btnProxyGoogle.Name = "btnProxyGoogle"
         Me.btnProxyGoogle.Size = New System.Drawing.Size(70, 25)
         Me.btnProxyGoogle.Text = "Proxy..."
@@ -547,7 +547,7 @@ Partial Class frmSettings
         Me.chkSaveOnStart.Text = "Catch the clipboard at once on start"
         Me.GroupBox2.Location = New System.Drawing.Point(8, 102)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(400, 150)
+        Me.GroupBox2.Size = New System.Drawing.Size(400, 190)
         Me.GroupBox2.Text = "Start-up"
         Me.chkStartUp.AutoSize = True
         Me.chkStartUp.Location = New System.Drawing.Point(8, 20)
@@ -684,8 +684,6 @@ Partial Class frmSettings
         Me.btnTestSound.Enabled = False
         Me.btnTestSoundOnUpload.Enabled = False
         Me.btnTestStart.Enabled = False
-        Me.btnTestStop.Enabled = False
-        Me.btnTestMailSent.Enabled = False
         Me.pnFiles.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label3, Me.txtTextFileName, Me.btnBrowText, Me.Label7, Me.cmbFileFormat, Me.chkMerge, Me.chkDelimiter, Me.lblDelimiter, Me.btnChangeDelimiter})
         Me.pnImages.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.txtImagesDirName, Me.btnBrowImages, Me.Label5, Me.cmbImagesFormat, Me.Label33, Me.trbImageQuality, Me.lblFileNameMask, Me.btnChangeFileNameMask, Me.Label34, Me.txtItemCounter, Me.chkEditImage, Me.Label39, Me.txtImageEditor, Me.btnBrowImageEditor})
         Me.pnGoogle.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label21, Me.Label9, Me.txtAlbumLogin, Me.Label8, Me.txtAlbumPwd, Me.btnTestGoogle, Me.Label13, Me.Label10, Me.lstPhotos, Me.btnNewAlbum, Me.btnRefresh, Me.chkAskComment, Me.chkProxyGoogle, Me.btnProxyGoogle})
@@ -707,7 +705,7 @@ Partial Class frmSettings
         Me.MinimizeBox = False
         Me.Name = "frmSettings"
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Settings"
         CType(Me.trbImageQuality, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtItemCounter, System.ComponentModel.ISupportInitialize).EndInit()
