@@ -2,6 +2,8 @@
 
 ''' <summary>Fresh globals in a temporary application folder, as the program's start-up fills them.</summary>
 Public MustInherit Class ProgramTest
+    Implements IDisposable
+
     Protected ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "cc-test-" & Guid.NewGuid().ToString("N"))
 
     Protected Sub New()
@@ -11,6 +13,13 @@ Public MustInherit Class ProgramTest
         AppSettings.TextFile = Folder & "\clipboard.txt"
         AppSettings.ImagesDir = Folder & "\images"
         savelastcliponly = False
+    End Sub
+
+    ''' <summary>Closes the windows the test left open.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
     End Sub
 End Class
 
