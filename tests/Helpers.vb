@@ -16,7 +16,7 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>Closes the windows the test left open.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
@@ -45,3 +45,54 @@ Public Module Answers
                    End Sub)
     End Sub
 End Module
+
+''' <summary>A small SMTP server on 127.0.0.1:25 that keeps each message it receives, with its commands.</summary>
+Public Class SmtpServer
+    Implements IDisposable
+    Private ReadOnly listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 25)
+    Public ReadOnly Received As New List(Of String)
+
+    Public Sub New()
+        listener.Server.SetSocketOption(Net.Sockets.SocketOptionLevel.Socket, Net.Sockets.SocketOptionName.ReuseAddress, True)
+        listener.Start()
+        Call New Threading.Thread(AddressOf Serve) With {.IsBackground = True}.Start()
+    End Sub
+
+    Private Sub Serve()
+        Try
+            Do
+                Using c As Net.Sockets.TcpClient = listener.AcceptTcpClient(), s As Net.Sockets.NetworkStream = c.GetStream(),
+                      r As New StreamReader(s), w As New StreamWriter(s) With {.AutoFlush = True, .NewLine = vbCrLf}
+                    w.WriteLine("220 localhost")
+                    Dim log As New Text.StringBuilder
+                    Dim line As String = r.ReadLine()
+                    Do Until line Is Nothing OrElse line.StartsWith("QUIT")
+                        log.AppendLine(line)
+                        If line.StartsWith("EHLO") Then
+                            w.WriteLine("250-localhost" & vbCrLf & "250 DSN")
+                        ElseIf line.StartsWith("DATA") Then
+                            w.WriteLine("354 go on")
+                            Do
+                                line = r.ReadLine()
+                                log.AppendLine(line)
+                            Loop Until line = "."
+                            SyncLock Received
+                                Received.Add(log.ToString())
+                            End SyncLock
+                            w.WriteLine("250 ok")
+                        Else
+                            w.WriteLine("250 ok")
+                        End If
+                        line = r.ReadLine()
+                    Loop
+                    w.WriteLine("221 bye")
+                End Using
+            Loop
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        listener.Stop()
+    End Sub
+End Class

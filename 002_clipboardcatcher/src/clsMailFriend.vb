@@ -36,6 +36,7 @@ Public Class clsMailFriend
                 m_message.Subject = GetMaskedText(AppSettings.MailSubject)
                 If AppSettings.MailReceiptRequest Then
                     m_message.DeliveryNotificationOptions = DeliveryNotificationOptions.OnSuccess Or DeliveryNotificationOptions.OnFailure
+                    m_message.Headers.Add("Disposition-Notification-To", AppSettings.MailFrom)
                 End If
                 If clip.ItemType = ItemTypes.image OrElse AppSettings.TextAsAttachment Then
                     m_message.Attachments.Add(New Attachment(clip.FileName))
