@@ -96,3 +96,33 @@ Public Class SmtpServer
         listener.Stop()
     End Sub
 End Class
+
+''' <summary>A real FTP server (Python's pyftpdlib) on a free local port, with a user and a folder of its own.</summary>
+Public Class FtpServer
+    Implements IDisposable
+    Public ReadOnly Root As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "cc-ftp-" & Guid.NewGuid().ToString("N"))).FullName
+    Public ReadOnly Address As String
+    Private ReadOnly server As Process
+
+    Public Sub New()
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Address = "127.0.0.1:" & port
+        server = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p " & port & " -w -u user -P secret -d " & Root) With {.UseShellExecute = False, .RedirectStandardError = True})
+        For i As Integer = 1 To 100
+            Try
+                Using New Net.Sockets.TcpClient("127.0.0.1", port)
+                End Using
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        server.Kill()
+    End Sub
+End Class

@@ -35,8 +35,10 @@ Public Class clsFTPier
         If AppSettings.FTPFolder <> "" Then uri &= "/" & AppSettings.FTPFolder
         Dim request As FtpWebRequest = DirectCast(WebRequest.Create(uri & "/" & fileName), FtpWebRequest)
         If AppSettings.UseProxyFTP Then
-            request.Proxy = New WebProxy(AppSettings.ProxyAddr, AppSettings.ProxyPort)
-            request.Proxy.Credentials = New NetworkCredential(AppSettings.ProxyLogin, AppSettings.ProxyPassword)
+            Dim proxy As New WebProxy(AppSettings.ProxyAddr, AppSettings.ProxyPort)
+            proxy.Credentials = New NetworkCredential(AppSettings.ProxyLogin, AppSettings.ProxyPassword)
+            ' Mono's FtpWebRequest drops a proxy, and connects directly.
+            request.Proxy = proxy
         End If
         request.Credentials = New NetworkCredential(AppSettings.FTPLogin, AppSettings.FTPPwd)
         Return request
