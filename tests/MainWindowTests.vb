@@ -52,8 +52,11 @@ Public Class MainWindowTests
         Process.Start("chmod", "+x " & Folder & "/browser").WaitForExit()
         Environment.SetEnvironmentVariable("BROWSER", Folder & "/browser")
         AppSettings.TrayMiddleClick = 1
+        AppSettings.hkGSearch = Keys.F8
         Using f As New frmClipboardCatcher
             f.Show()
+            ' The stored hotkey is registered at the start, so it is held.
+            Assert.Equal(0, RegisterHotKey(0, 1, MOD_WIN, Keys.F8))
             Hotkey(f, hkStartStop)
             Assert.True(f.Watching)
             Hotkey(f, hkShowHide)
