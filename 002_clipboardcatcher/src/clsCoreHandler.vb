@@ -78,10 +78,9 @@ Public Class clsCoreHandler
             Dim rtf As String = clip.OriginalText
             If clip.ItemType <> ItemTypes.rtf Then rtf = NewRtf(rtf).Rtf
             AppendRtf(If(delim = "", Nothing, NewRtf(delim).Rtf), rtf)
-        ElseIf savelastcliponly Then
-            File.WriteAllText(AppSettings.TextFile, If(delim = "", "", delim & vbCrLf) & clip.OriginalText & vbCrLf)
         Else
-            File.AppendAllText(AppSettings.TextFile, If(delim = "", "", delim & vbCrLf) & clip.OriginalText & vbCrLf)
+            Dim entry As String = If(delim = "", "", delim & vbCrLf) & clip.OriginalText & vbCrLf
+            If savelastcliponly Then File.WriteAllText(AppSettings.TextFile, entry) Else File.AppendAllText(AppSettings.TextFile, entry)
         End If
 
         clip.FileName = WorkingFileName(ext)

@@ -14,7 +14,7 @@ Public Class clsGoogleFriend
 
     Friend docs As New DocumentsService(Application.ProductName)
     Friend picasa As New PicasaService(Application.ProductName)
-    Private login As String = AppSettings.GoogleWebLogin
+    Private login As String
 
     Public Sub New()
         SetCredentials(AppSettings.GoogleWebLogin, AppSettings.GoogleWebPwd)
