@@ -54,6 +54,10 @@ Public Class MailTests
         Assert.Contains("Subject: Clip " & Now.Year, mail)
         Assert.Equal("Caught in " & Now.Year & vbCrLf & vbCrLf & "the clip", Body(mail))
         Assert.Equal(AppSettings.SoundOnMailSent, player.SoundLocation)
+        AppSettings.MailSubject = "" : AppSettings.MailBody = ""
+        mail = Send(TextClip())
+        Assert.DoesNotMatch("(?m)^Subject: *\S", mail)
+        Assert.Equal(vbCrLf & vbCrLf & "the clip", Body(mail))
     End Sub
 
     <Fact>

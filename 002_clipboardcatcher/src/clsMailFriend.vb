@@ -20,7 +20,7 @@ Public Class clsMailFriend
             If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
             body = dlg.TextBox1.Text
         Else
-            body = GetMaskedText(AppSettings.MailBody)
+            body = If(AppSettings.MailBody = "", "", GetMaskedText(AppSettings.MailBody))
         End If
         Try
             m_client.Host = AppSettings.MailServer
@@ -33,7 +33,7 @@ Public Class clsMailFriend
                     m_message.To.Add(New MailAddress(to_item, to_item, System.Text.Encoding.UTF8))
                 Next
                 m_message.SubjectEncoding = System.Text.Encoding.UTF8
-                m_message.Subject = GetMaskedText(AppSettings.MailSubject)
+                m_message.Subject = If(AppSettings.MailSubject = "", "", GetMaskedText(AppSettings.MailSubject))
                 If AppSettings.MailReceiptRequest Then
                     m_message.DeliveryNotificationOptions = DeliveryNotificationOptions.OnSuccess Or DeliveryNotificationOptions.OnFailure
                     m_message.Headers.Add("Disposition-Notification-To", AppSettings.MailFrom)
