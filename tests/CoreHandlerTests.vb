@@ -30,9 +30,13 @@ Public Class RtfCatchTests
             Clipboard.SetDataObject(dObj)
             CoreHandler.CatchClipboard()
         Next
-        Dim doc As String = File.ReadAllText(AppSettings.TextFile)
         Assert.Equal(ItemTypes.rtf, CoreHandler.ItemList(0).ItemType)
-        ' One document: its first group closes at the very end.
+        Assert.Equal("--" & vbLf & "alpha" & vbLf & "--" & vbLf & "beta" & vbLf & "--" & vbLf & "gamma", DocumentText().Trim())
+    End Sub
+
+    ''' <summary>The text of the RTF text file, which must be one document: its first group closes at the very end.</summary>
+    Private Shared Function DocumentText() As String
+        Dim doc As String = File.ReadAllText(AppSettings.TextFile)
         Dim depth As Integer = 0
         For i As Integer = 0 To doc.TrimEnd().Length - 1
             If doc(i) = "{"c Then depth += 1
@@ -41,8 +45,58 @@ Public Class RtfCatchTests
         Next
         Using r As New RichTextBox
             r.Rtf = doc
-            Assert.Equal("--" & vbLf & "alpha" & vbLf & "--" & vbLf & "beta" & vbLf & "--" & vbLf & "gamma", r.Text.Trim())
+            Return r.Text
         End Using
+    End Function
+
+    Private Shared Sub CopyInOtherProgram(ByVal text As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("xclip", "-selection clipboard") With {.UseShellExecute = False, .RedirectStandardInput = True})
+            p.StandardInput.Write(text)
+            p.StandardInput.Close()
+            p.WaitForExit()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs the program, catching from its start, with these settings and what another program
+    ''' copied. It runs on its own: Mono fails to read xclip's text once this process has set the clipboard.
+    ''' </summary>
+    Private Function StartProgram(ByVal copied As String) As Process
+        CopyInOtherProgram(copied)
+        AppSettings.SaveOnstart = True
+        strAppFolder = Folder & "/clipboardcatcher"
+        AppSettings.Save()
+        Dim start As New ProcessStartInfo("mono", """" & GetType(clsCoreHandler).Assembly.Location & """ -start -hide") With {.UseShellExecute = False}
+        start.EnvironmentVariables("HOME") = Folder
+        Return Process.Start(start)
+    End Function
+
+    Private Sub WaitForTextFileToHold(ByVal text As String)
+        Dim until As Date = Now.AddSeconds(30)
+        Do Until (File.Exists(AppSettings.TextFile) AndAlso File.ReadAllText(AppSettings.TextFile).Contains(text)) OrElse Now > until
+            Threading.Thread.Sleep(100)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub TextOfOtherProgramsIsCaughtInTheFilesFormat()
+        AppSettings.FileFormat = "RTF"
+        AppSettings.TextFile = Folder & "/clipboard.rtf"
+        Using program As Process = StartProgram("rtf clip one")
+            WaitForTextFileToHold("rtf clip one")
+            CopyInOtherProgram("rtf clip two")
+            WaitForTextFileToHold("rtf clip two")
+            program.Kill()
+        End Using
+        Dim text As String = DocumentText()
+        Assert.True(text.IndexOf("rtf clip one") >= 0 AndAlso text.IndexOf("rtf clip two") > text.IndexOf("rtf clip one"), text)
+        AppSettings.FileFormat = "HTML"
+        AppSettings.TextFile = Folder & "/clipboard.html"
+        Using program As Process = StartProgram("html clip")
+            WaitForTextFileToHold("html clip")
+            program.Kill()
+        End Using
+        Assert.Contains("html clip", File.ReadAllText(AppSettings.TextFile))
     End Sub
 End Class
 

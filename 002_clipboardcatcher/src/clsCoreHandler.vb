@@ -63,8 +63,10 @@ Public Class clsCoreHandler
             Case "RTF" : fmt = TextDataFormat.Rtf : ext = "rtf"
             Case "CSV" : fmt = TextDataFormat.CommaSeparatedValue : ext = "csv"
         End Select
-        If Clipboard.ContainsText(fmt) Then
-            clip.OriginalText = Clipboard.GetText(fmt)
+        ' Some programs' text is offered in every format: RTF must begin as RTF, HTML and CSV be there.
+        Dim given As String = If(Clipboard.ContainsText(fmt), Clipboard.GetText(fmt), "")
+        If given <> "" AndAlso (fmt <> TextDataFormat.Rtf OrElse given.StartsWith("{\rtf")) Then
+            clip.OriginalText = given
             If fmt = TextDataFormat.Rtf Then clip.ItemType = ItemTypes.rtf
         Else
             ' Plain text instead of the file's format.
