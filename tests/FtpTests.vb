@@ -52,13 +52,7 @@ Public Class FtpTests
     <Fact>
     Public Sub WithoutAServerTheSettingsOpenOnTheFtpPage()
         AppSettings.FTPserver = ""
-        Dim page As Integer = 0
-        AnswerNext(Function(f) TypeOf f Is frmSettings, Sub(f)
-                                                             page = DirectCast(f, frmSettings).intMode
-                                                             f.Close()
-                                                         End Sub)
-        Upload(New ClipboardItem)
-        Assert.Equal(4, page)
+        Assert.Equal(4, SettingsPageOpenedBy(Sub() Upload(New ClipboardItem)))
     End Sub
 
     <Fact>

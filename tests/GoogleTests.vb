@@ -80,13 +80,7 @@ Public Class GoogleTests
     <Fact>
     Public Sub WithoutALoginTheSettingsOpenOnTheGooglePage()
         AppSettings.GoogleWebLogin = ""
-        Dim page As Integer = 0
-        AnswerNext(Function(f) TypeOf f Is frmSettings, Sub(f)
-                                                             page = DirectCast(f, frmSettings).intMode
-                                                             f.Close()
-                                                         End Sub)
-        Call New clsGoogleFriend().FooDoc(New ClipboardItem)
-        Assert.Equal(2, page)
+        Assert.Equal(2, SettingsPageOpenedBy(Sub() Call New clsGoogleFriend().FooDoc(New ClipboardItem)))
     End Sub
 
     <Fact>

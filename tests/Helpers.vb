@@ -36,6 +36,17 @@ Public Module Answers
         t.Start()
     End Sub
 
+    ''' <summary>The page the settings window opens on while the job runs; the window is closed at once.</summary>
+    Public Function SettingsPageOpenedBy(ByVal job As Action) As Integer
+        Dim page As Integer = 0
+        AnswerNext(Function(f) TypeOf f Is frmSettings, Sub(f)
+                                                             page = DirectCast(f, frmSettings).intMode
+                                                             f.Close()
+                                                         End Sub)
+        job()
+        Return page
+    End Function
+
     ''' <summary>Closes the next message box and hands on its text.</summary>
     Public Sub AnswerMessageBox(ByVal read As Action(Of String))
         AnswerNext(Function(f) f.GetType().Name = "MessageBoxForm",

@@ -135,13 +135,7 @@ Public Class HistoryWindowTests
         Catch3()
         Using h As frmClipboardContent = Open()
             h.ListView1.Items(1).Selected = True
-            Dim page As Integer = 0
-            AnswerNext(Function(f) TypeOf f Is frmSettings, Sub(f)
-                                                                 page = DirectCast(f, frmSettings).intMode
-                                                                 f.Close()
-                                                             End Sub)
-            h.tsbMail.PerformClick()
-            Assert.Equal(3, page)
+            Assert.Equal(3, SettingsPageOpenedBy(Sub() h.tsbMail.PerformClick()))
         End Using
     End Sub
 End Class
