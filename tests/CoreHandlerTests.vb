@@ -34,6 +34,29 @@ Public Class RtfCatchTests
         Assert.Equal("--" & vbLf & "alpha" & vbLf & "--" & vbLf & "beta" & vbLf & "--" & vbLf & "gamma", DocumentText().Trim())
     End Sub
 
+    <Fact>
+    Public Sub MergedClipKeepsItsColorAndFont()
+        AppSettings.FileFormat = "RTF"
+        AppSettings.TextFile = Folder & "\clipboard.rtf"
+        AppSettings.InsertDelimiter = False
+        For Each clip As String In {"{\fonttbl{\f0\fswiss Arial;}}{\colortbl ;\red255\green0\blue0;}\f0\cf1 red", "{\fonttbl{\f0\fmodern Courier;}}{\colortbl ;\red0\green0\blue255;}\f0\fs20\cf1 blue"}
+            Dim dObj As New DataObject
+            dObj.SetText("x", TextDataFormat.Text)
+            dObj.SetText("{\rtf1\ansi" & clip & "\par}", TextDataFormat.Rtf)
+            Clipboard.SetDataObject(dObj)
+            CoreHandler.CatchClipboard()
+        Next
+        Assert.Equal("red" & vbLf & "blue", DocumentText().Trim())
+        Dim doc As String = File.ReadAllText(AppSettings.TextFile)
+        Assert.Contains("{\colortbl ;\red255\green0\blue0;\red0\green0\blue255;}", doc)
+        Assert.Contains("\f1 \fs20", doc)
+        Using r As New RichTextBox
+            r.Rtf = doc
+            r.Select(r.Text.IndexOf("blue"), 4)
+            Assert.Equal(Color.Blue.ToArgb(), r.SelectionColor.ToArgb())
+        End Using
+    End Sub
+
     ''' <summary>The text of the RTF text file, which must be one document: its first group closes at the very end.</summary>
     Private Shared Function DocumentText() As String
         Dim doc As String = File.ReadAllText(AppSettings.TextFile)

@@ -36,10 +36,12 @@ Public Class HistoryWindowTests
             Clipboard.SetText("three")
             CoreHandler.CatchClipboard()
             Assert.Equal("three", h.ListView1.Items(0).Text)
+            h.Close()
+            ' A catch after the window closed still works, and no longer reaches the window.
+            Clipboard.SetText("four")
+            CoreHandler.CatchClipboard()
+            Assert.Equal(4, h.ListView1.Items.Count)
         End Using
-        ' A catch after the window closed still works.
-        Clipboard.SetText("four")
-        CoreHandler.CatchClipboard()
     End Sub
 
     <Fact>

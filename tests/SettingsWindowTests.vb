@@ -110,6 +110,10 @@ Public Class SettingsWindowTests
         Assert.Equal(0, AppSettings.hkHistory)
         s.GetType().GetMethod("txthkShowHide_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s, {Nothing, New KeyEventArgs(Keys.Back)})
         Assert.Equal("NONE", s.txthkShowHide.Text)
+        Assert.Equal(0, AppSettings.hkShowHide)
+        ' The cleared key is free again.
+        s.GetType().GetMethod("txtHKHistory_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s, {Nothing, New KeyEventArgs(Keys.F7)})
+        Assert.Equal(Keys.F7, CType(AppSettings.hkHistory, Keys))
     End Sub
 
     <Fact>
@@ -147,10 +151,15 @@ Public Class SettingsWindowTests
         p.Show()
         Assert.Equal("proxy.local", p.txtProxyAddr.Text)
         p.txtProxyPort.Text = "port"
-        Assert.Throws(Of FormatException)(Sub() p.OK_Button.PerformClick())
-        Assert.False(p.IsDisposed)
-        p.txtProxyPort.Text = "3128"
         p.txtProxyLogin.Text = "me"
+        Dim message As String = Nothing
+        AnswerMessageBox(Sub(t) message = t)
+        p.OK_Button.PerformClick()
+        Assert.StartsWith(allStrings(67), message)
+        Assert.False(p.IsDisposed)
+        ' Nothing is stored until the port is a number.
+        Assert.Equal("", AppSettings.ProxyLogin)
+        p.txtProxyPort.Text = "3128"
         p.OK_Button.PerformClick()
         Assert.Equal(3128, AppSettings.ProxyPort)
         Assert.Equal("me", AppSettings.ProxyLogin)

@@ -100,9 +100,9 @@ Public Class clsRTF
             tmpStr = tmpStr.Remove(0, idx1)
             insertTo = insertTo.Insert(curIndex, "{\f" & fontIndex.ToString & " " & tmpStr & "}")
 
-            Dim exp As New Text.RegularExpressions.Regex("\\f\d+\s")
-            ' Every \fN in the content is renumbered to the new index, and the header comes from
-            ' insertFrom because getContent analyzed it last.
+            Dim exp As New Text.RegularExpressions.Regex("\\f\d+\s?")
+            ' Every \fN in the content, with its delimiting space if any, is renumbered to the new
+            ' index, and the header comes from insertFrom because getContent analyzed it last.
             insertFrom = header & exp.Replace(getContent(insertFrom), "\f" & fontIndex.ToString & " ") & "}"
             fontIndex += 1
         Next
@@ -113,12 +113,18 @@ Public Class clsRTF
         AnalizeRTF(insertTo)
         Dim curIndex As Integer = colorTableEnd
         Dim hasColorTable As Boolean = (colorTable <> "")
+        Dim colorCount As Integer = colorTable.Split(";"c).Length - 1
 
         AnalizeRTF(insertFrom)
+        Dim entries As String = colorTable.Replace("\colortbl", "").TrimStart()
+        ' An auto entry (an empty one first) is insertTo's own; \cf0 keeps pointing at it.
+        Dim auto As Integer = If(entries.StartsWith(";"), 1, 0)
         ' Without a color table of its own, insertTo gets insertFrom's whole group after its font table.
         If hasColorTable Then
-            ' Only the entries join insertTo's table; a second \colortbl keyword would break it.
-            insertTo = insertTo.Insert(curIndex, colorTable.Replace("\colortbl", "").TrimStart())
+            ' Only the colors join insertTo's table, after its own, and insertFrom's color numbers
+            ' follow them; a second \colortbl keyword would break it.
+            insertTo = insertTo.Insert(curIndex, entries.Substring(auto))
+            insertFrom = Text.RegularExpressions.Regex.Replace(insertFrom, "\\(cf|cb|highlight)(\d+)", Function(m) "\" & m.Groups(1).Value & If(m.Groups(2).Value = "0" And auto = 1, 0, CInt(m.Groups(2).Value) + colorCount - auto))
         ElseIf colorTable <> "" Then
             insertTo = insertTo.Insert(curIndex + 1, "{" & colorTable & "}")
         End If
@@ -126,8 +132,9 @@ Public Class clsRTF
 
     Public Sub InsertNewText(ByRef insertTo As String, ByRef insertFrom As String)
         AnalizeRTF(insertFrom)
-        ' The copied text runs from just after insertFrom's header up to its last closing brace.
-        insertTo = insertTo.Insert(insertTo.LastIndexOf("}") - 1, insertFrom.Substring(headerEnd + 1, insertFrom.LastIndexOf("}") - headerEnd - 1))
+        ' The copied text runs from just after insertFrom's header up to its last closing brace, and
+        ' goes in just before insertTo's.
+        insertTo = insertTo.Insert(insertTo.LastIndexOf("}"), insertFrom.Substring(headerEnd + 1, insertFrom.LastIndexOf("}") - headerEnd - 1))
     End Sub
 
     Private Function GetLastFontIndex(ByVal fontDef As String) As Integer

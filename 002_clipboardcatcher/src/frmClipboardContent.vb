@@ -33,7 +33,10 @@ Public Class frmClipboardContent
     Private Sub frmClipboardContent_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         AppSettings.HistoryLocation = Me.Location
         AppSettings.HistorySize = Me.Size
-
+        ' The handlers added at Load go with the window, so a closed one is no longer refreshed.
+        RemoveHandler CoreHandler.SuccessOnImage, AddressOf onCoreHandlerSuccess
+        RemoveHandler CoreHandler.SuccessOnText, AddressOf onCoreHandlerSuccess
+        RemoveHandler CoreHandler.ItemRemoved, AddressOf RefreshList
     End Sub
 
     Private Sub frmClipboardContent_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
@@ -135,8 +138,12 @@ Public Class frmClipboardContent
                     dObj.SetText(itm.OriginalText, TextDataFormat.CommaSeparatedValue)
                 End If
             End If
-            Clipboard.SetDataObject(dObj)
-            .Watching = watching
+            ' Watching comes back even when another program holds the clipboard and the write throws.
+            Try
+                Clipboard.SetDataObject(dObj)
+            Finally
+                .Watching = watching
+            End Try
         End With
     End Sub
 

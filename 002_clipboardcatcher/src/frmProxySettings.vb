@@ -1,13 +1,20 @@
 Public Class frmProxySettings
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' Empty, non-numeric or out-of-range port text is reported before anything is stored, and
+        ' the dialog stays open.
+        Dim port As Integer
+        Try
+            port = Integer.Parse(txtProxyPort.Text)
+        Catch ex As Exception
+            MsgBox(allStrings(67) & " " & ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         With AppSettings
             .ProxyAddr = txtProxyAddr.Text
             .ProxyLogin = txtProxyLogin.Text
             .ProxyPassword = txtProxyPwd.Text
-            ' Throws on empty, non-numeric or out-of-range port text, and address, user name and
-            ' password are already stored by then.
-            .ProxyPort = Integer.Parse(txtProxyPort.Text)
+            .ProxyPort = port
         End With
         ' Reached only after the port parses, so the caller never gets OK with the port unsaved.
         Me.DialogResult = Windows.Forms.DialogResult.OK

@@ -240,6 +240,8 @@ Partial Public Class frmSettings
         End If
         If key = 8 Or key = 27 Then 'esc/backspace
             Me.txthkShowHide.Text = "NONE"
+            UnregisterHotKey(Me.Owner.Handle.ToInt32, hkShowHide)
+            AppSettings.hkShowHide = 0
             e.Handled = True
             Exit Sub
         End If
@@ -269,6 +271,8 @@ Partial Public Class frmSettings
         End If
         If key = 8 Or key = 27 Then 'esc/backspace
             Me.txthkStartStop.Text = "NONE"
+            UnregisterHotKey(Me.Owner.Handle.ToInt32, hkStartStop)
+            AppSettings.hkStartStop = 0
             e.Handled = True
             Exit Sub
         End If
@@ -293,6 +297,8 @@ Partial Public Class frmSettings
         End If
         If key = 8 Or key = 27 Then 'esc/backspace
             Me.txthkGSearch.Text = "NONE"
+            UnregisterHotKey(Me.Owner.Handle.ToInt32, hkGSearch)
+            AppSettings.hkGSearch = 0
             e.Handled = True
             Exit Sub
         End If
@@ -448,14 +454,16 @@ Partial Public Class frmSettings
 
     Private Sub btnBrowImageEditor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowImageEditor.Click
         With OpenFileDialog1
-            ' These settings stay on the shared OpenFileDialog1 and also apply when a sound file
-            ' is browsed afterward.
+            ' The shared OpenFileDialog1 loses the exe filter afterward, so sound files are browsed
+            ' unfiltered.
             .DefaultExt = "exe"
             .CheckFileExists = True
             .Filter = "exe files (*.exe)|*.exe|All files (*.*)|*.*"
             If .ShowDialog = DialogResult.OK Then
                 txtImageEditor.Text = .FileName
             End If
+            .DefaultExt = ""
+            .Filter = ""
         End With
 
     End Sub
@@ -511,6 +519,8 @@ Partial Public Class frmSettings
         End If
         If key = 8 Or key = 27 Then 'esc/backspace
             Me.txtHKHistory.Text = "NONE"
+            UnregisterHotKey(Me.Owner.Handle.ToInt32, hkHistory)
+            AppSettings.hkHistory = 0
             e.Handled = True
             Exit Sub
         End If

@@ -57,6 +57,10 @@ Partial Public Class frmSettings
             lblEMailResult.Text = "Error: " & ex.Message
             lblEMailResult.ForeColor = Color.Red
             lblEMailResult.Refresh()
+        Finally
+            ' Disposing closes the server connection after each test.
+            If m_message IsNot Nothing Then m_message.Dispose()
+            m_client.Dispose()
         End Try
 
 
