@@ -118,13 +118,13 @@ Public Class clsRTF
         AnalizeRTF(insertFrom)
         Dim entries As String = colorTable.Replace("\colortbl", "").TrimStart()
         ' An auto entry (an empty one first) is insertTo's own; \cf0 keeps pointing at it.
-        Dim auto As Integer = If(entries.StartsWith(";"), 1, 0)
+        Dim autoEntry As Integer = If(entries.StartsWith(";"), 1, 0)
         ' Without a color table of its own, insertTo gets insertFrom's whole group after its font table.
         If hasColorTable Then
             ' Only the colors join insertTo's table, after its own, and insertFrom's color numbers
             ' follow them; a second \colortbl keyword would break it.
-            insertTo = insertTo.Insert(curIndex, entries.Substring(auto))
-            insertFrom = Text.RegularExpressions.Regex.Replace(insertFrom, "\\(cf|cb|highlight)(\d+)", Function(m) "\" & m.Groups(1).Value & If(m.Groups(2).Value = "0" And auto = 1, 0, CInt(m.Groups(2).Value) + colorCount - auto))
+            insertTo = insertTo.Insert(curIndex, entries.Substring(autoEntry))
+            insertFrom = Text.RegularExpressions.Regex.Replace(insertFrom, "\\(cf|cb|highlight)(\d+)", Function(m) "\" & m.Groups(1).Value & If(m.Groups(2).Value = "0" And autoEntry = 1, 0, CInt(m.Groups(2).Value) + colorCount - autoEntry))
         ElseIf colorTable <> "" Then
             insertTo = insertTo.Insert(curIndex + 1, "{" & colorTable & "}")
         End If
