@@ -16,7 +16,7 @@ Partial Public Class frmSettings
         ' had ended.
         lblEMailResult.Refresh()
         Dim m_client As New SmtpClient()
-        Dim m_message As MailMessage
+        Dim m_message As MailMessage = Nothing
         Try
             ' The setup is inside the Try, so a blank or malformed server, sender or recipient
             ' shows in the red error label.
