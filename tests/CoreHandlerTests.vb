@@ -24,11 +24,7 @@ Public Class RtfCatchTests
         AppSettings.TextFile = Folder & "\clipboard.rtf"
         AppSettings.TextDelimiter = "'--'"
         For Each word As String In {"alpha", "beta", "gamma"}
-            Dim dObj As New DataObject
-            dObj.SetText(word, TextDataFormat.Text)
-            dObj.SetText("{\rtf1\ansi{\fonttbl{\f0\fswiss Arial;}}{\colortbl ;\red255\green0\blue0;}\f0\cf1 " & word & "\par" & vbCrLf & "}", TextDataFormat.Rtf)
-            Clipboard.SetDataObject(dObj)
-            CoreHandler.CatchClipboard()
+            CatchRtf(word, "{\rtf1\ansi{\fonttbl{\f0\fswiss Arial;}}{\colortbl ;\red255\green0\blue0;}\f0\cf1 " & word & "\par" & vbCrLf & "}")
         Next
         Assert.Equal(ItemTypes.rtf, CoreHandler.ItemList(0).ItemType)
         Assert.Equal("--" & vbLf & "alpha" & vbLf & "--" & vbLf & "beta" & vbLf & "--" & vbLf & "gamma", DocumentText().Trim())
@@ -40,11 +36,7 @@ Public Class RtfCatchTests
         AppSettings.TextFile = Folder & "\clipboard.rtf"
         AppSettings.InsertDelimiter = False
         For Each clip As String In {"{\fonttbl{\f0\fswiss Arial;}}{\colortbl ;\red255\green0\blue0;}\f0\cf1 red", "{\fonttbl{\f0\fmodern Courier;}}{\colortbl ;\red0\green0\blue255;}\f0\fs20\cf1 blue"}
-            Dim dObj As New DataObject
-            dObj.SetText("x", TextDataFormat.Text)
-            dObj.SetText("{\rtf1\ansi" & clip & "\par}", TextDataFormat.Rtf)
-            Clipboard.SetDataObject(dObj)
-            CoreHandler.CatchClipboard()
+            CatchRtf("x", "{\rtf1\ansi" & clip & "\par}")
         Next
         Assert.Equal("red" & vbLf & "blue", DocumentText().Trim())
         Dim doc As String = File.ReadAllText(AppSettings.TextFile)
@@ -55,6 +47,15 @@ Public Class RtfCatchTests
             r.Select(r.Text.IndexOf("blue"), 4)
             Assert.Equal(Color.Blue.ToArgb(), r.SelectionColor.ToArgb())
         End Using
+    End Sub
+
+    ''' <summary>Catches a clip that offers both plain text and RTF, as a word processor's does.</summary>
+    Private Shared Sub CatchRtf(ByVal text As String, ByVal rtf As String)
+        Dim dObj As New DataObject
+        dObj.SetText(text, TextDataFormat.Text)
+        dObj.SetText(rtf, TextDataFormat.Rtf)
+        Clipboard.SetDataObject(dObj)
+        CoreHandler.CatchClipboard()
     End Sub
 
     ''' <summary>The text of the RTF text file, which must be one document: its first group closes at the very end.</summary>
