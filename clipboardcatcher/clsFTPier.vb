@@ -9,7 +9,7 @@ Imports System.Net
 Public Class clsFTPier
     Implements IDisposable
 
-    Public Sub Foo(ByVal clip As ClipboardItem)
+    Public Sub Upload(ByVal clip As ClipboardItem)
         If AppSettings.FTPserver = "" Then
             frmClipboardCatcher.ShowSettings(4)
             Exit Sub

@@ -52,7 +52,7 @@ Public Class clsGoogleFriend
         picasa.Insert(New Uri(PicasaQuery.CreatePicasaUri(login)), entry)
     End Sub
 
-    Public Sub FooImage(ByVal clip As ClipboardItem)
+    Public Sub UploadImage(ByVal clip As ClipboardItem)
         If AppSettings.GoogleWebLogin = "" Then
             frmClipboardCatcher.ShowSettings(2)
             Exit Sub
@@ -78,7 +78,7 @@ Public Class clsGoogleFriend
         End Try
     End Sub
 
-    Public Sub FooDoc(ByVal clip As ClipboardItem)
+    Public Sub UploadDoc(ByVal clip As ClipboardItem)
         If AppSettings.GoogleWebLogin = "" Then
             frmClipboardCatcher.ShowSettings(2)
             Exit Sub

@@ -9,7 +9,7 @@ Public Class clsMailFriend
 
     Private m_client As New SmtpClient
 
-    Public Sub Foo(ByVal clip As ClipboardItem)
+    Public Sub Send(ByVal clip As ClipboardItem)
         If AppSettings.MailServer = "" Then
             frmClipboardCatcher.ShowSettings(3)
             Exit Sub

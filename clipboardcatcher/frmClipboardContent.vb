@@ -229,14 +229,14 @@ Public Class frmClipboardContent
         With New clsMailFriend
             ' These buttons are enabled only while an item is selected, so index 0 exists when
             ' clicked.
-            .Foo(DirectCast(ListView1.SelectedItems(0).Tag, ClipboardItem))
+            .Send(DirectCast(ListView1.SelectedItems(0).Tag, ClipboardItem))
             .Dispose()
         End With
     End Sub
 
     Private Sub tsbFtp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbFtp.Click
         With New clsFTPier
-            .Foo(DirectCast(ListView1.SelectedItems(0).Tag, ClipboardItem))
+            .Upload(DirectCast(ListView1.SelectedItems(0).Tag, ClipboardItem))
             .Dispose()
         End With
     End Sub
@@ -245,9 +245,9 @@ Public Class frmClipboardContent
         With New clsGoogleFriend
             Dim clip As ClipboardItem = DirectCast(ListView1.SelectedItems(0).Tag, ClipboardItem)
             If (clip.ItemType = ItemTypes.image) Then
-                .FooImage(clip)
+                .UploadImage(clip)
             Else
-                .FooDoc(clip)
+                .UploadDoc(clip)
             End If
             .Dispose()
         End With

@@ -18,7 +18,7 @@ Public Class FtpTests
 
     Private Shared Sub Upload(ByVal clip As ClipboardItem)
         Using f As New clsFTPier
-            f.Foo(clip)
+            f.Upload(clip)
         End Using
     End Sub
 

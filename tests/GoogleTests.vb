@@ -68,8 +68,8 @@ Public Class GoogleTests
                                                            DirectCast(f, frmDialog).TextBox1.Text = "nice"
                                                            DirectCast(f, frmDialog).OK_Button.PerformClick()
                                                        End Sub)
-        g.FooImage(CoreHandler.ItemList(1))
-        g.FooDoc(CoreHandler.ItemList(0))
+        g.UploadImage(CoreHandler.ItemList(1))
+        g.UploadDoc(CoreHandler.ItemList(0))
         Assert.Equal(before + 2, uploadsCounter)
         Dim photo As PicasaEntry = DirectCast(g.picasa.Query(New PhotoQuery(PicasaQuery.CreatePicasaUri("me", "1"))).Entries.Single(), PicasaEntry)
         Assert.Equal(Path.GetFileName(CoreHandler.ItemList(1).FileName), photo.Title.Text)
@@ -80,7 +80,7 @@ Public Class GoogleTests
     <Fact>
     Public Sub WithoutALoginTheSettingsOpenOnTheGooglePage()
         AppSettings.GoogleWebLogin = ""
-        Assert.Equal(2, SettingsPageOpenedBy(Sub() Call New clsGoogleFriend().FooDoc(New ClipboardItem)))
+        Assert.Equal(2, SettingsPageOpenedBy(Sub() Call New clsGoogleFriend().UploadDoc(New ClipboardItem)))
     End Sub
 
     <Fact>

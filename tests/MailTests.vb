@@ -18,7 +18,7 @@ Public Class MailTests
 
     Private Function Send(ByVal clip As ClipboardItem) As String
         Using m As New clsMailFriend
-            m.Foo(clip)
+            m.Send(clip)
         End Using
         Return Server.Received.Last()
     End Function
@@ -88,7 +88,7 @@ Public Class MailTests
         Dim message As String = Nothing
         AnswerMessageBox(Sub(t) message = t)
         Using m As New clsMailFriend
-            m.Foo(TextClip())
+            m.Send(TextClip())
         End Using
         Assert.StartsWith(allStrings(67), message)
     End Sub
