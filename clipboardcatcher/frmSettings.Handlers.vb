@@ -234,11 +234,11 @@ Partial Public Class frmSettings
         Dim key As Integer = e.KeyValue
         ' Releasing one of these keys on its own is swallowed and changes neither the text nor the
         ' registered hotkey. This lets modifier presses pass without being taken as the hotkey.
-        If key = 17 Or key = 18 Or key = 92 Or key = 91 Or key = 16 Or key = 20 Or key = 13 Or key = 9 Then
+        If key = Keys.ControlKey Or key = Keys.Menu Or key = Keys.RWin Or key = Keys.LWin Or key = Keys.ShiftKey Or key = Keys.CapsLock Or key = Keys.Enter Or key = Keys.Tab Then
             e.Handled = True
             Exit Sub
         End If
-        If key = 8 Or key = 27 Then 'esc/backspace
+        If key = Keys.Back Or key = Keys.Escape Then
             Me.txthkShowHide.Text = "NONE"
             UnregisterHotKey(Me.Owner.Handle.ToInt32, hkShowHide)
             AppSettings.hkShowHide = 0
@@ -253,9 +253,9 @@ Partial Public Class frmSettings
         UnregisterHotKey(Me.Owner.Handle.ToInt32, hkShowHide)
         AppSettings.hkShowHide = 0
         ' Hotkeys are registered on the owner's window handle, so this form must be shown with an
-        ' owner. Only e.KeyCode is registered, always with the &H8 modifier, while the text above
+        ' owner. Only e.KeyCode is registered, always with the MOD_WIN modifier, while the text above
         ' shows e.KeyData, which also carries any held modifiers.
-        If RegisterHotKey(Me.Owner.Handle.ToInt32, hkShowHide, &H8, e.KeyCode) = 0 Then
+        If RegisterHotKey(Me.Owner.Handle.ToInt32, hkShowHide, MOD_WIN, e.KeyCode) = 0 Then
             MsgBox(allStrings(70), MsgBoxStyle.Exclamation)
             Me.txthkShowHide.Text = ""
         Else
@@ -265,11 +265,11 @@ Partial Public Class frmSettings
 
     Private Sub txthkStartStop_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txthkStartStop.KeyUp
         Dim key As Integer = e.KeyValue
-        If key = 17 Or key = 18 Or key = 92 Or key = 91 Or key = 16 Or key = 20 Or key = 13 Or key = 9 Then
+        If key = Keys.ControlKey Or key = Keys.Menu Or key = Keys.RWin Or key = Keys.LWin Or key = Keys.ShiftKey Or key = Keys.CapsLock Or key = Keys.Enter Or key = Keys.Tab Then
             e.Handled = True
             Exit Sub
         End If
-        If key = 8 Or key = 27 Then 'esc/backspace
+        If key = Keys.Back Or key = Keys.Escape Then
             Me.txthkStartStop.Text = "NONE"
             UnregisterHotKey(Me.Owner.Handle.ToInt32, hkStartStop)
             AppSettings.hkStartStop = 0
@@ -280,7 +280,7 @@ Partial Public Class frmSettings
         Me.txthkStartStop.Text = [Enum].GetName(GetType(Keys), e.KeyData)
         UnregisterHotKey(Me.Owner.Handle.ToInt32, hkStartStop)
         AppSettings.hkStartStop = 0
-        If RegisterHotKey(Me.Owner.Handle.ToInt32, hkStartStop, &H8, e.KeyCode) = 0 Then
+        If RegisterHotKey(Me.Owner.Handle.ToInt32, hkStartStop, MOD_WIN, e.KeyCode) = 0 Then
             MsgBox(allStrings(70), MsgBoxStyle.Exclamation)
             Me.txthkStartStop.Text = ""
         Else
@@ -291,11 +291,11 @@ Partial Public Class frmSettings
 
     Private Sub txthkGSearch_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txthkGSearch.KeyUp
         Dim key As Integer = e.KeyValue
-        If key = 17 Or key = 18 Or key = 92 Or key = 91 Or key = 16 Or key = 20 Or key = 13 Or key = 9 Then
+        If key = Keys.ControlKey Or key = Keys.Menu Or key = Keys.RWin Or key = Keys.LWin Or key = Keys.ShiftKey Or key = Keys.CapsLock Or key = Keys.Enter Or key = Keys.Tab Then
             e.Handled = True
             Exit Sub
         End If
-        If key = 8 Or key = 27 Then 'esc/backspace
+        If key = Keys.Back Or key = Keys.Escape Then
             Me.txthkGSearch.Text = "NONE"
             UnregisterHotKey(Me.Owner.Handle.ToInt32, hkGSearch)
             AppSettings.hkGSearch = 0
@@ -306,7 +306,7 @@ Partial Public Class frmSettings
         Me.txthkGSearch.Text = [Enum].GetName(GetType(Keys), e.KeyData)
         UnregisterHotKey(Me.Owner.Handle.ToInt32, hkGSearch)
         AppSettings.hkGSearch = 0
-        If RegisterHotKey(Me.Owner.Handle.ToInt32, hkGSearch, &H8, e.KeyCode) = 0 Then
+        If RegisterHotKey(Me.Owner.Handle.ToInt32, hkGSearch, MOD_WIN, e.KeyCode) = 0 Then
             MsgBox(allStrings(70), MsgBoxStyle.Exclamation)
             Me.txthkGSearch.Text = ""
         Else
@@ -513,11 +513,11 @@ Partial Public Class frmSettings
 
     Private Sub txtHKHistory_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHKHistory.KeyUp
         Dim key As Integer = e.KeyValue
-        If key = 17 Or key = 18 Or key = 92 Or key = 91 Or key = 16 Or key = 20 Or key = 13 Or key = 9 Then
+        If key = Keys.ControlKey Or key = Keys.Menu Or key = Keys.RWin Or key = Keys.LWin Or key = Keys.ShiftKey Or key = Keys.CapsLock Or key = Keys.Enter Or key = Keys.Tab Then
             e.Handled = True
             Exit Sub
         End If
-        If key = 8 Or key = 27 Then 'esc/backspace
+        If key = Keys.Back Or key = Keys.Escape Then
             Me.txtHKHistory.Text = "NONE"
             UnregisterHotKey(Me.Owner.Handle.ToInt32, hkHistory)
             AppSettings.hkHistory = 0
@@ -528,7 +528,7 @@ Partial Public Class frmSettings
         Me.txtHKHistory.Text = [Enum].GetName(GetType(Keys), e.KeyData)
         UnregisterHotKey(Me.Owner.Handle.ToInt32, hkHistory)
         AppSettings.hkHistory = 0
-        If RegisterHotKey(Me.Owner.Handle.ToInt32, hkHistory, &H8, e.KeyCode) = 0 Then
+        If RegisterHotKey(Me.Owner.Handle.ToInt32, hkHistory, MOD_WIN, e.KeyCode) = 0 Then
             MsgBox(allStrings(70), MsgBoxStyle.Exclamation)
             Me.txtHKHistory.Text = ""
         Else
