@@ -173,7 +173,7 @@ Public Class frmClipboardContent
     ''' The settings panel sits over the split container at the same spot. While it is shown, the
     ''' list and all clip buttons are disabled so no clip action runs underneath.
     ''' </summary>
-    Private Sub btnSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSettings.Click
+    Private Sub tsbSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSettings.Click
         If onTop Then
             pnSettings.SendToBack()
             pnSettings.BorderStyle = Windows.Forms.BorderStyle.None
@@ -202,15 +202,15 @@ Public Class frmClipboardContent
         CoreHandler.RemoveItem(clip)
     End Sub
 
-    Private Sub btnPush_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPush.Click
+    Private Sub tsbPush_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPush.Click
         Me.mnuPushItBack_Click(sender, e)
     End Sub
 
-    Private Sub btnRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbRemove.Click
+    Private Sub tsbRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbRemove.Click
         Me.mnuRemoveItFromHistory_Click(sender, e)
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSave.Click
+    Private Sub tsbSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSave.Click
         If ListView1.SelectedItems.Count <> 1 Then Exit Sub
         Dim clip As ClipboardItem = DirectCast(ListView1.SelectedItems(0).Tag, ClipboardItem)
         Dim ext As String = (System.IO.Path.GetExtension(clip.FileName)).ToLower()
@@ -254,7 +254,7 @@ Public Class frmClipboardContent
     End Sub
 
     Private Sub pbClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbClose.Click
-        btnSettings_Click(sender, e)
+        tsbSettings_Click(sender, e)
     End Sub
 #End Region
 

@@ -191,7 +191,7 @@ Partial Public Class frmSettings
         End With
     End Sub
 
-    Private Sub txtSoundFile_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSoundFileOnSave.TextChanged
+    Private Sub txtSoundFileOnSave_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSoundFileOnSave.TextChanged
         ' Test playback is offered only when a file name is entered.
         btnTestSound.Enabled = Not (txtSoundFileOnSave.Text = "")
     End Sub
@@ -315,11 +315,11 @@ Partial Public Class frmSettings
     End Sub
 
 
-    Private Sub txtSoundStartStop_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSoundStart.TextChanged
+    Private Sub txtSoundStart_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSoundStart.TextChanged
         btnTestStart.Enabled = Not (txtSoundStart.Text = "")
     End Sub
 
-    Private Sub btnBrowseStartStop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowseStart.Click
+    Private Sub btnBrowseStart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowseStart.Click
         With OpenFileDialog1
             If txtSoundStart.Text <> "" Then
                 .FileName = txtSoundStart.Text
@@ -333,7 +333,7 @@ Partial Public Class frmSettings
         End With
     End Sub
 
-    Private Sub btnTestStartStop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTestStart.Click
+    Private Sub btnTestStart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTestStart.Click
         Try
             PlaySound(txtSoundStart.Text)
         Catch ex As Exception
@@ -341,7 +341,7 @@ Partial Public Class frmSettings
         End Try
     End Sub
 
-    Private Sub btnImagesProxy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProxyGoogle.Click, btnProxyFTP.Click
+    Private Sub btnProxy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProxyGoogle.Click, btnProxyFTP.Click
         frmProxySettings.ShowDialog(Me)
     End Sub
 
@@ -360,7 +360,7 @@ Partial Public Class frmSettings
         End If
     End Sub
 
-    Private Sub lblFileNameMask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeFileNameMask.Click
+    Private Sub btnChangeFileNameMask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeFileNameMask.Click
         Dim dlg As New frmFileNameBuilder("filename")
         dlg.Text = "ClipboardCC - " & allStrings(71)
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -376,7 +376,7 @@ Partial Public Class frmSettings
         btnChangeDelimiter.Enabled = chkDelimiter.Checked
     End Sub
 
-    Private Sub lblDelimiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeDelimiter.Click
+    Private Sub btnChangeDelimiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeDelimiter.Click
         Dim dlg As New frmFileNameBuilder("textdelimiter")
         dlg.Text = "ClipboardCC - " & allStrings(73)
         If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -432,7 +432,7 @@ Partial Public Class frmSettings
         lblMailBody.Enabled = Not chkAskMailBody.Checked
     End Sub
 
-    Private Sub chkProxyGoogle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkProxyGoogle.CheckedChanged, chkProxyFTP.CheckedChanged
+    Private Sub chkProxy_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkProxyGoogle.CheckedChanged, chkProxyFTP.CheckedChanged
         ' Dispatch is by control name, so renaming either checkbox silently stops this handler
         ' from updating it.
         Dim c As CheckBox = sender
@@ -480,7 +480,7 @@ Partial Public Class frmSettings
         Label33.Enabled = cmbImagesFormat.Text = "JPG"
     End Sub
 
-    Private Sub RadioButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.Click, RadioButton6.Click, RadioButton5.Click, RadioButton4.Click, RadioButton3.Click, RadioButton2.Click, RadioButton7.Click, RadioButton8.Click
+    Private Sub RadioButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.Click, RadioButton6.Click, RadioButton5.Click, RadioButton4.Click, RadioButton3.Click, RadioButton2.Click, RadioButton7.Click, RadioButton8.Click
 
         Dim rb As RadioButton = sender
         ' Each radio button's Tag must be the name of a panel placed directly on the form.

@@ -80,7 +80,7 @@ Partial Public Class frmSettings
                 Me.Close()
         End Select
     End Sub
-    Private Sub FrmFileSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim tempPara() As String
         Dim curPara, s As String
 
