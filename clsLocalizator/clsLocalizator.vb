@@ -38,10 +38,10 @@ Public Class clsLocalizator
     Public Function GetLocalizedString(ByVal engstring As String) As String
         If engstring = "" Then Return ""
         If Not CurrentCultureFileExists Then Return engstring
-        Dim index As String = ""
+        Dim translation As String = ""
         ' A missing key or empty translation returns the English text.
-        If Not data.TryGetValue(engstring, index) OrElse index = "" Then index = engstring
-        Return index
+        If Not data.TryGetValue(engstring, translation) OrElse translation = "" Then translation = engstring
+        Return translation
 
     End Function
 
