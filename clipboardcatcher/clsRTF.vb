@@ -139,17 +139,14 @@ Public Class clsRTF
 
     Private Function GetLastFontIndex(ByVal fontDef As String) As Integer
         Dim idxStart As Integer
-        Dim idx1 As Integer
         fontDef = fontDef.Replace("\fonttbl", "")
         idxStart = fontDef.LastIndexOf("{\f") + 3
         Try
             ' A "\" terminator is tried first; if it is missing or the text before it isn't
             ' numeric, the number is read up to a space instead.
-            idx1 = Integer.Parse(fontDef.Substring(idxStart, fontDef.IndexOf("\", idxStart) - idxStart))
-            Return idx1
+            Return Integer.Parse(fontDef.Substring(idxStart, fontDef.IndexOf("\", idxStart) - idxStart))
         Catch ex As Exception
-            idx1 = Integer.Parse(fontDef.Substring(idxStart, fontDef.IndexOf(" ", idxStart) - idxStart))
-            Return idx1
+            Return Integer.Parse(fontDef.Substring(idxStart, fontDef.IndexOf(" ", idxStart) - idxStart))
         End Try
     End Function
 

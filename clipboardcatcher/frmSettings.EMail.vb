@@ -22,8 +22,7 @@ Partial Public Class frmSettings
             ' shows in the red error label.
             m_client.Host = txtMailServer.Text
 
-            Dim SMTPUserInfo As New System.Net.NetworkCredential(txtMailLogin.Text, txtMailPWD.Text)
-            m_client.Credentials = SMTPUserInfo
+            m_client.Credentials = New System.Net.NetworkCredential(txtMailLogin.Text, txtMailPWD.Text)
 
             m_message = New MailMessage()
             ' The address also serves as the display name.

@@ -207,7 +207,7 @@ Partial Public Class frmSettings
         ' Split on a single space, so runs of spaces give empty entries that match no case. For
         ' example, "-start  -hide" gives {"-start", "", "-hide"}. Matching is case-sensitive, and
         ' unknown flags are ignored.
-        tempPara = AppSettings.CommandParams.Split(CType(" ", Char))
+        tempPara = AppSettings.CommandParams.Split(" "c)
 
         For Each curPara In tempPara
             Select Case curPara
